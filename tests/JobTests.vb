@@ -47,7 +47,7 @@ Public Class JobTests
     End Sub
 
     Private Function 履歴件数(ByVal strLike As String) As Long
-        Using con As New MySqlConnection(DB), cmd As New MySqlCommand("SELECT COUNT(*) FROM 履歴データ WHERE 内容 LIKE @p", con)
+        Using con As New MySqlConnection(DB), cmd As New MySqlCommand("SELECT COUNT(*) FROM 履歴データ WHERE 内容 LIKE @p AND 処理日時 > NOW() - INTERVAL 1 DAY", con)
             con.Open()
             cmd.Parameters.AddWithValue("@p", strLike)
             Return CLng(cmd.ExecuteScalar())
