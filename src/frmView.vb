@@ -17,10 +17,10 @@ Public Class frmView
         End With
     End Sub
 
-    Private Sub frmVieWH0302MT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmView_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
-    Private Sub frmVieWH0302MT_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmView_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         Dim toolStripItems As System.Windows.Forms.ToolStrip = Me.Viewer1.Toolbar.ToolStrip
 
@@ -30,7 +30,7 @@ Public Class frmView
         Me.Refresh()
 
     End Sub
-    Private Sub frmVieWH0302MT_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmView_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F1 Then
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
