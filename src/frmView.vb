@@ -24,8 +24,8 @@ Public Class frmView
 
         Dim toolStripItems As System.Windows.Forms.ToolStrip = Me.Viewer1.Toolbar.ToolStrip
 
-        toolStripItems.Items.Add(btn2)
-        toolStripItems.Items.Add(btn1)
+        toolStripItems.Items.Add(btnPrint)
+        toolStripItems.Items.Add(btnClose)
 
         Me.Refresh()
 
@@ -90,14 +90,14 @@ Public Class frmView
 
     End Sub
 
-    Private WithEvents btn1 As New System.Windows.Forms.ToolStripButton("F1 終了")
+    Private WithEvents btnClose As New System.Windows.Forms.ToolStripButton("F1 終了")
 
-    Private Sub btn1_Click(sender As Object, e As EventArgs) Handles btn1.Click
+    Private Sub btn1_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 
-    Private WithEvents btn2 As New System.Windows.Forms.ToolStripButton("F9 印刷")
-    Private Sub btn2_Click(sender As Object, e As EventArgs) Handles btn2.Click
+    Private WithEvents btnPrint As New System.Windows.Forms.ToolStripButton("F9 印刷")
+    Private Sub btn2_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         subPRINT_Go()
     End Sub
 
