@@ -92,12 +92,12 @@ Public Class frmView
 
     Private WithEvents btnClose As New System.Windows.Forms.ToolStripButton("F1 終了")
 
-    Private Sub btn1_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
 
     Private WithEvents btnPrint As New System.Windows.Forms.ToolStripButton("F9 印刷")
-    Private Sub btn2_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
+    Private Sub btnPrint_Click(sender As Object, e As EventArgs) Handles btnPrint.Click
         subPRINT_Go()
     End Sub
 
