@@ -22,10 +22,10 @@ Public Class frmView
 
     Private Sub frmView_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
-        Dim toolStripItems As System.Windows.Forms.ToolStrip = Me.Viewer1.Toolbar.ToolStrip
+        Dim toolStrip As System.Windows.Forms.ToolStrip = Me.Viewer1.Toolbar.ToolStrip
 
-        toolStripItems.Items.Add(btnPrint)
-        toolStripItems.Items.Add(btnClose)
+        toolStrip.Items.Add(btnPrint)
+        toolStrip.Items.Add(btnClose)
 
         Me.Refresh()
 
