@@ -20,12 +20,12 @@ Public Class FrmSelectKubn
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         ' This is the list position, not the category code: "11 現金仕入" gives 4. With nothing
         ' selected it is -1, the same value Cancel sets.
-        gintSeelectKubn = cboKUBUN.SelectedIndex
+        gintSelectKubn = cboKUBUN.SelectedIndex
         Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        gintSeelectKubn = -1
+        gintSelectKubn = -1
         Me.Close()
     End Sub
 End Class

@@ -1,6 +1,6 @@
 '共通変数と起動処理
 Module modMain
-    Public gintSeelectKubn As Integer = -1      'コピー後の区分 (一覧の位置、-1 は未選択)
+    Public gintSelectKubn As Integer = -1      'コピー後の区分 (一覧の位置、-1 は未選択)
     Public gobjCommDB As clsCommDB
     Public gstrPGMID As String
     Public glngIni担当者 As Long
@@ -25,7 +25,7 @@ Module modMain
         Using frm As New FrmSelectKubn
             frm.ShowDialog()
         End Using
-        If gintSeelectKubn = -1 Then Exit Sub
+        If gintSelectKubn = -1 Then Exit Sub
 
         Using frm As New frmView
             frm.Viewer1.LoadDocument(args(0))

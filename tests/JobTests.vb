@@ -68,16 +68,16 @@ Public Class JobTests
     <Fact>
     Public Sub 区分選択_一覧の位置を渡しキャンセルと未選択はマイナス1で終了()
         Dim seen As List(Of Form) = Run(AddressOf 選択, Sub(f) f.Close())
-        Assert.Equal(4, gintSeelectKubn)
+        Assert.Equal(4, gintSelectKubn)
         Assert.IsType(Of frmView)(seen(1))
 
         seen = Run(Sub(f) CType(f, FrmSelectKubn).btnCancel.PerformClick())
-        Assert.Equal(-1, gintSeelectKubn)
+        Assert.Equal(-1, gintSelectKubn)
         Assert.Single(seen)
 
-        gintSeelectKubn = 4
+        gintSelectKubn = 4
         seen = Run(Sub(f) CType(f, FrmSelectKubn).btnOK.PerformClick())
-        Assert.Equal(-1, gintSeelectKubn)
+        Assert.Equal(-1, gintSelectKubn)
         Assert.Single(seen)
     End Sub
 
