@@ -17,7 +17,7 @@ Public Class clsCommDB
     End Function
 
     '文書管理連番 (SEQ_999) を採番する
-    Public Function pfcGetRrinrSEQ_999() As Integer
+    Public Function pfcGetRenbanSEQ_999() As Integer
         mintPrintSEQ_999 = CInt(pfcExecute("SELECT NEXTVAL(SEQ_999)"))
         Return mintPrintSEQ_999
     End Function

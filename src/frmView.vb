@@ -72,7 +72,7 @@ Public Class frmView
             ' Both calls must run before the log line, which reads mintPrintSEQ_999; it is padded
             ' to eight digits, so 42 becomes 00000042.
             gobjCommDB.pfcGetSysdate()
-            gobjCommDB.pfcGetRrinrSEQ_999()
+            gobjCommDB.pfcGetRenbanSEQ_999()
 
             '履歴データテーブルへの出力処理
             gobjCommDB.psbログ出力(gstrPGMID & _
