@@ -66,7 +66,6 @@ Public Class frmView
 
             GrapeCity.ActiveReports.PrintExtension.Print(Me.Viewer1.Document, False, False, False)
             Cursor = Cursors.Default
-            dlg = Nothing
 
 
             ' Both calls must run before the log line, which reads mintPrintSEQ_999; it is padded
